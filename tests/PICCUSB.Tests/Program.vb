@@ -10,7 +10,7 @@ Friend Class Program
     Inherits PICCUSB.My.MyApplication
 
     Private Shared uiThread As Control
-    Public Shared LogFile As String = Path.Combine(Path.GetTempPath(), "piccusb-tests-usb.log")
+    Public Shared ReadOnly LogFile As String = Path.Combine(Path.GetTempPath(), "piccusb-tests-usb.log")
 
     ''' <summary>Runs body on the UI thread with a freshly started program.</summary>
     Shared Sub Open(ByVal body As Action(Of Form1), Optional ByVal unplugged As Boolean = False)
@@ -27,7 +27,7 @@ Friend Class Program
             t.Start()
             ready.WaitOne()
         End If
-        Environment.SetEnvironmentVariable("USBGENCOM_UNPLUGGED", If(unplugged, "1", Nothing))
+        Unplug(unplugged)
         Dim failure As Exception = Nothing
         uiThread.Invoke(Sub()
                             Try
@@ -46,10 +46,14 @@ Friend Class Program
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
-    ''' <summary>The reports the board received since the program started, one byte array each.</summary>
-    Shared Function Sent() As List(Of Byte())
-        If Not File.Exists(LogFile) Then Return New List(Of Byte())
-        Return File.ReadAllLines(LogFile).Select(Function(l) l.Split(" "c).Select(Function(h) Convert.ToByte(h, 16)).ToArray()).ToList()
+    Shared Sub Unplug(ByVal unplugged As Boolean)
+        Environment.SetEnvironmentVariable("USBGENCOM_UNPLUGGED", If(unplugged, "1", Nothing))
+    End Sub
+
+    ''' <summary>The reports the board received since the program was shown, each cut to its first bytes, in hex.</summary>
+    Shared Function Sent(ByVal bytes As Integer) As String()
+        If Not File.Exists(LogFile) Then Return {}
+        Return File.ReadAllLines(LogFile).Select(Function(l) l.Substring(0, bytes * 3 - 1)).ToArray()
     End Function
 
     ''' <summary>Types the script into the editor and runs it with "Esegui Script".</summary>
@@ -57,6 +61,16 @@ Friend Class Program
         f.m_syntaxRichTextBox.Text = script
         f.EseguiScriptToolStripMenuItem.PerformClick()
     End Sub
+
+    ''' <summary>Runs main's body as a script and returns the reports it sent.</summary>
+    Shared Function Sends(ByVal body As String, ByVal bytes As Integer) As String()
+        Dim reports As String() = Nothing
+        Open(Sub(f)
+                 RunScript(f, "public void main() { " & body & " }")
+                 reports = Sent(bytes)
+             End Sub)
+        Return reports
+    End Function
 
     ''' <summary>After ms, and every 50 ms until it returns True, runs step on the UI thread.</summary>
     Shared Sub Later(ByVal ms As Integer, ByVal [step] As Func(Of Boolean))
@@ -68,18 +82,28 @@ Friend Class Program
         timer.Start()
     End Sub
 
-    ''' <summary>Closes the next dialog box that opens over the form and returns its caption and text.</summary>
-    Shared Function AnswerDialog(ByVal answer As Action(Of Form)) As Func(Of String)
+    ''' <summary>
+    ''' Answers the next dialog box that opens over the form (closes it when answer is Nothing) and
+    ''' gives back its caption and message.
+    ''' </summary>
+    Shared Function AnswerDialog(Optional ByVal answer As Action(Of Form) = Nothing) As Func(Of String)
         Dim seen As String = Nothing
         Later(100, Function()
                        Dim box = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(d) Not TypeOf d Is Form1)
                        If box Is Nothing Then Return False
-                       Dim text = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                       seen = box.Text & "|" & If(text Is Nothing, "", CStr(text.GetValue(box)))
-                       answer(box)
+                       Dim message = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                       seen = box.Text & "|" & If(message Is Nothing, "", CStr(message.GetValue(box)))
+                       If answer Is Nothing Then box.Close() Else answer(box)
                        Return True
                    End Function)
         Return Function() seen
     End Function
+
+    ''' <summary>Fills a dialog's text or file name box and presses its OK, Open or Save button.</summary>
+    Shared Sub Accept(ByVal d As Form, ByVal value As String)
+        d.Controls.Cast(Of Control).First(Function(c) TypeOf c Is TextBox OrElse
+            (TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown)).Text = value
+        d.Controls.OfType(Of Button).First(Function(b) {"OK", "Open", "Save"}.Contains(b.Text)).PerformClick()
+    End Sub
 
 End Class
