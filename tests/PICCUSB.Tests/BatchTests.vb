@@ -42,13 +42,13 @@ Public Class BatchTests
     ''' </summary>
     Private Function Window(ByVal title As String, ByVal close As Boolean) As Boolean
         Dim x = XOpenDisplay(display)
-        Dim root, parent, children As IntPtr, count As Integer
+        Dim root, parent, children As IntPtr, count As Integer, found As Boolean
         XQueryTree(x, XDefaultRootWindow(x), root, parent, children, count)
         For i = 0 To count - 1
             Dim w = Marshal.ReadIntPtr(children, i * IntPtr.Size), name As IntPtr = IntPtr.Zero
             XFetchName(x, w, name)
             If Marshal.PtrToStringAnsi(name) <> title Then Continue For
-            Window = True
+            found = True
             If close Then
                 Dim ev(23) As IntPtr
                 ev(0) = New IntPtr(33) ' ClientMessage
@@ -60,6 +60,7 @@ Public Class BatchTests
             End If
         Next
         XCloseDisplay(x)
+        Return found
     End Function
 
     <Fact>
