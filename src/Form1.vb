@@ -486,7 +486,7 @@ Public Class Form1
     Private Sub ManualeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ManualeToolStripMenuItem.Click
         Dim docPath As String = My.Application.Info.DirectoryPath
         docPath = Path.Combine(docPath, "man")
-        docPath = Path.Combine(docPath, "Manual.pdf ")
+        docPath = Path.Combine(docPath, "Manual.pdf")
         If File.Exists(docPath) Then
             Try
                 System.Diagnostics.Process.Start(docPath)
@@ -502,7 +502,7 @@ Public Class Form1
     Private Sub ImpostazioniPWMToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImpostazioniPWMToolStripMenuItem.Click
         Dim docPath As String = My.Application.Info.DirectoryPath
         docPath = Path.Combine(docPath, "man")
-        docPath = Path.Combine(docPath, "pwm_48M.pdf ")
+        docPath = Path.Combine(docPath, "pwm_48M.pdf")
         If File.Exists(docPath) Then
             Try
                 System.Diagnostics.Process.Start(docPath)
