@@ -27,8 +27,8 @@ Public Class Form1
     Dim batchMode As Boolean = False
 
     ''' <summary>
-    ''' Set to False only by the command line. It then routes compile errors to the log file instead
-    ''' of a message box, and the form disposes itself after the run.
+    ''' Set to False only by the command line. It then routes compile errors and a missing device to
+    ''' the log file instead of a message box, and the form disposes itself after the run.
     ''' </summary>
     Dim UIPresent As Boolean = True
     Dim isClosing As Boolean = False
@@ -83,7 +83,12 @@ Public Class Form1
         parametri.HID.Connect()
         If Not parametri.HID.isAlive Then
             LabelStatus.Text = "Non Connesso"
-            MsgBox("Device non trovato", MsgBoxStyle.Exclamation)
+            If UIPresent Then
+                MsgBox("Device non trovato", MsgBoxStyle.Exclamation)
+            Else
+                writeLOG("Device non trovato")
+                Me.Dispose()
+            End If
             Exit Sub
         End If
 
@@ -251,14 +256,15 @@ Public Class Form1
         ReceivedText(SerialPort1.ReadExisting())
     End Sub
     ''' <summary>
-    ''' SerialPort raises DataReceived on a worker thread, so the text is marshalled back to the UI
-    ''' thread before touching txtSerial.
+    ''' SerialPort raises DataReceived on a worker thread, so the text is posted back to the UI
+    ''' thread before touching txtSerial. The worker does not wait for it, so closing the port
+    ''' from the UI thread cannot deadlock.
     ''' </summary>
     Private Sub ReceivedText(ByVal [text] As String)
 
         If Me.txtSerial.InvokeRequired Then
             Dim x As New SetTextCallback(AddressOf ReceivedText)
-            Me.Invoke(x, New Object() {(text)})
+            Me.BeginInvoke(x, New Object() {(text)})
         Else
             Me.txtSerial.AppendText(text)
         End If
@@ -399,12 +405,15 @@ Public Class Form1
     End Sub
     Dim _fileName As String = ""
     Private Sub CaricaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CaricaToolStripMenuItem.Click
+        Dim tmp As String = ""
         Dim Open As New OpenFileDialog
         Open.Filter = "File di testo|*.txt"
-        If Open.ShowDialog = System.Windows.Forms.DialogResult.OK Then _fileName = Open.FileName
+        If Open.ShowDialog = System.Windows.Forms.DialogResult.OK Then tmp = Open.FileName
         Open.Dispose()
+        If tmp = "" Then Return
         Try
-            m_syntaxRichTextBox.Text = System.IO.File.ReadAllText(_fileName, System.Text.Encoding.Default)
+            m_syntaxRichTextBox.Text = System.IO.File.ReadAllText(tmp, System.Text.Encoding.Default)
+            _fileName = tmp
             ' Rewriting the title also clears the " (*)" unsaved marker.
             Me.Text = "USB SWISS Knife [" + Path.GetFileNameWithoutExtension(_fileName) + "]"
         Catch ex As Exception
@@ -420,13 +429,14 @@ Public Class Form1
         salva.Dispose()
         If tmp = "" Then Return
         Try
-
+            ' The text is written beside the file first, so a failed write leaves the old file.
+            System.IO.File.WriteAllText(tmp & ".tmp", m_syntaxRichTextBox.Text, System.Text.Encoding.Default)
             System.IO.File.Delete(tmp)
-            System.IO.File.WriteAllText(tmp, m_syntaxRichTextBox.Text, System.Text.Encoding.Default)
+            System.IO.File.Move(tmp & ".tmp", tmp)
             _fileName = tmp
             Me.Text = "USB SWISS Knife [" + Path.GetFileNameWithoutExtension(_fileName) + "]"
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore salvataggio")
         End Try
 
     End Sub
@@ -436,11 +446,12 @@ Public Class Form1
         ' never prompts.
         If _fileName = "" OrElse Not System.IO.File.Exists(_fileName) Then Return
         Try
+            System.IO.File.WriteAllText(_fileName & ".tmp", m_syntaxRichTextBox.Text, System.Text.Encoding.Default)
             System.IO.File.Delete(_fileName)
-            System.IO.File.WriteAllText(_fileName, m_syntaxRichTextBox.Text, System.Text.Encoding.Default)
+            System.IO.File.Move(_fileName & ".tmp", _fileName)
             Me.Text = "USB SWISS Knife [" + Path.GetFileNameWithoutExtension(_fileName) + "]"
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore salvataggio")
         End Try
     End Sub
 

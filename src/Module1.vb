@@ -96,10 +96,10 @@ Module Module1
 
     ' converte due parole di 8 bit (2x byte) in una parola di 16 bit
     Function BCD_to_Int(ByVal Low As Integer, ByVal High As Integer) As Integer
-        ' Formats each part as four hex digits, joins them, then parses the text as a decimal
-        ' number. For example, High=&H12 and Low=&H34 give "00120034", which becomes 120034. Any
+        ' Formats each part as two hex digits, joins them, then parses the text as a decimal
+        ' number. For example, High=&H12 and Low=&H34 give "1234", which becomes 1234. Any
         ' hex digit A-F in either part makes Convert.ToInt32 throw a FormatException.
-        Return Convert.ToInt32(High.ToString("X4") & Low.ToString("X4"))
+        Return Convert.ToInt32(High.ToString("X2") & Low.ToString("X2"))
     End Function
 
     ''' <summary>

@@ -748,11 +748,11 @@ Public Class HID_OOK
         Dim iBuffer(63) As Byte
         Dim oBuffer(63) As Byte
         iBuffer(0) = &H72
-        ' Byte 1 holds the list count as given. Only the first 32 elements are copied, starting at
-        ' byte 3. The count and each element must fit 0..255.
-        iBuffer(1) = arr.Count
+        ' Only the first 32 elements are copied, starting at byte 3, and byte 1 holds how many
+        ' were copied. Each element must fit 0..255.
+        iBuffer(1) = Math.Min(arr.Count, 32)
         iBuffer(2) = tBit100us
-        Dim n As Byte = arr.Count
+        Dim n As Byte = iBuffer(1)
         If n > 32 Then n = 32
         For i = 0 To n - 1
             iBuffer(3 + i) = arr(i)

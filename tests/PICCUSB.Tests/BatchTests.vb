@@ -27,11 +27,11 @@ Public Class BatchTests
         server.Kill()
     End Sub
 
-    Private Function Start(ByVal source As String, ByVal ui As String) As Process
+    Private Function Start(ByVal source As String, ByVal ui As String, Optional ByVal unplugged As String = Nothing) As Process
         File.WriteAllText(script, source)
         Dim info As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PICCUSB.exe") & """ " & script & "," & runLog & "," & ui) With {.UseShellExecute = False}
         info.EnvironmentVariables("DISPLAY") = display
-        info.EnvironmentVariables.Remove("USBGENCOM_UNPLUGGED")
+        info.EnvironmentVariables("USBGENCOM_UNPLUGGED") = unplugged
         info.EnvironmentVariables.Remove("USBGENCOM_LOG")
         Return Process.Start(info)
     End Function
@@ -68,6 +68,10 @@ Public Class BatchTests
         Dim program = Start("public void main() {" & vbLf & "  LOG(""fatto"");" & vbLf & "}", "False")
         Assert.True(program.WaitForExit(60000))
         Assert.Equal("fatto", File.ReadAllText(runLog).Trim(ChrW(&HFEFF), ChrW(13), ChrW(10)))
+        File.Delete(runLog)
+        program = Start("public void main() { LOG(""fatto""); }", "False", "1")
+        Assert.True(program.WaitForExit(60000))
+        Assert.Equal("Device non trovato", File.ReadAllText(runLog).Trim(ChrW(&HFEFF), ChrW(13), ChrW(10)))
     End Sub
 
     <Fact>

@@ -72,7 +72,7 @@ Public Class BoardTests
         Dim reports = Program.Sends("OOK_Init_Ex(1, 2, 3, 4); var a = new System.Collections.ArrayList(); " &
                                     "for (int i = 0; i < 40; i++) a.Add(i % 2); OOK_Send(5, a);", 36)
         Assert.StartsWith("71 01 02 03 04", reports(0))
-        Assert.Equal("72 28 05" & String.Concat(Enumerable.Repeat(" 00 01", 16)) & " 00", reports(1))
+        Assert.Equal("72 20 05" & String.Concat(Enumerable.Repeat(" 00 01", 16)) & " 00", reports(1))
     End Sub
 
     <Fact>

@@ -19,6 +19,9 @@ Public Class EditorTests
                          keyUp.Invoke(f.m_syntaxRichTextBox, {New KeyEventArgs(Keys.A)})
                          keyUp.Invoke(f.m_syntaxRichTextBox, {New KeyEventArgs(Keys.A)})
                          Assert.Equal("USB SWISS Knife [piccusb-carica] (*)", f.Text)
+                         Program.AnswerDialog()
+                         f.CaricaToolStripMenuItem.PerformClick()
+                         Assert.Equal("public void main() { } // a", f.m_syntaxRichTextBox.Text)
                          f.SalvaToolStripMenuItem.PerformClick()
                          Assert.Equal("public void main() { } // a", File.ReadAllText(loaded).TrimStart(ChrW(&HFEFF)))
                          Assert.Equal("USB SWISS Knife [piccusb-carica]", f.Text)
@@ -60,9 +63,8 @@ Public Class EditorTests
                                                                received.Invoke(f, {"mondo"})
                                                            End Sub)
                          worker.Start()
-                         Do While worker.IsAlive
-                             Application.DoEvents()
-                         Loop
+                         Assert.True(worker.Join(5000))
+                         Application.DoEvents()
                          Assert.Equal("ciao mondo", f.txtSerial.Text)
                      End Sub)
     End Sub
