@@ -750,10 +750,10 @@ Public Class HID_OOK
         iBuffer(0) = &H72
         ' Only the first 32 elements are copied, starting at byte 3, and byte 1 holds how many
         ' were copied. Each element must fit 0..255.
-        iBuffer(1) = Math.Min(arr.Count, 32)
         iBuffer(2) = tBit100us
-        Dim n As Byte = iBuffer(1)
+        Dim n As Integer = arr.Count
         If n > 32 Then n = 32
+        iBuffer(1) = n
         For i = 0 To n - 1
             iBuffer(3 + i) = arr(i)
         Next
