@@ -415,7 +415,7 @@ Public Class Form1
             m_syntaxRichTextBox.Text = System.IO.File.ReadAllText(tmp, System.Text.Encoding.Default)
             _fileName = tmp
             ' Rewriting the title also clears the " (*)" unsaved marker.
-            Me.Text = "USB SWISS Knife [" + Path.GetFileNameWithoutExtension(_fileName) + "]"
+            Me.Text = progName + " [" + Path.GetFileNameWithoutExtension(_fileName) + "]"
         Catch ex As Exception
         End Try
     End Sub
@@ -434,7 +434,7 @@ Public Class Form1
             System.IO.File.Delete(tmp)
             System.IO.File.Move(tmp & ".tmp", tmp)
             _fileName = tmp
-            Me.Text = "USB SWISS Knife [" + Path.GetFileNameWithoutExtension(_fileName) + "]"
+            Me.Text = progName + " [" + Path.GetFileNameWithoutExtension(_fileName) + "]"
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore salvataggio")
         End Try
@@ -449,7 +449,7 @@ Public Class Form1
             System.IO.File.WriteAllText(_fileName & ".tmp", m_syntaxRichTextBox.Text, System.Text.Encoding.Default)
             System.IO.File.Delete(_fileName)
             System.IO.File.Move(_fileName & ".tmp", _fileName)
-            Me.Text = "USB SWISS Knife [" + Path.GetFileNameWithoutExtension(_fileName) + "]"
+            Me.Text = progName + " [" + Path.GetFileNameWithoutExtension(_fileName) + "]"
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore salvataggio")
         End Try
