@@ -173,7 +173,6 @@ Public Class Form1
         System.Windows.Forms.Application.DoEvents()
         parametri.script = Nothing
         GC.Collect()
-        parametri.script = Nothing
         ' Ends the process here, including any run loop still on the call stack.
         System.Environment.Exit(0)
     End Sub
