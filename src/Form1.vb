@@ -56,7 +56,7 @@ Public Class Form1
 
 
         System.Windows.Forms.Application.DoEvents()
-        txtDebug.Text = tag & vbTab & CUInt(valore) & "d" & vbTab & " (0x" & Hex(valore) & ")" & vbNewLine & txtDebug.Text
+        txtDebug.Text = tag & vbTab & valore & "d" & vbTab & " (0x" & Hex(valore) & ")" & vbNewLine & txtDebug.Text
 
         System.Windows.Forms.Application.DoEvents()
 
